@@ -1,0 +1,3 @@
+Public Class AccountEntity
+    Public Property Id As Integer
+End Class

@@ -1,0 +1,3 @@
+Public Class CreditCard
+    Public Property MaskedCardNumber As String
+End Class

@@ -1,0 +1,4 @@
+Public Class LineItem
+    Public Property ServiceName As String
+    Public Property Price As Decimal
+End Class

@@ -1,0 +1,3 @@
+Public Class Service
+    Public Property DisplayText As String
+End Class
