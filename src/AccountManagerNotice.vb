@@ -23,7 +23,7 @@ Public Class AccountManagerNotice
         ' the body holds only the closing lines.
         Select Case type
             Case AdminNoticeType.PaymentMethodExpired
-                Body = String.Format("This email is to inform you that the payment method for {0}, associated with account service #{1}, will expire soon.", EmailManager.GetCompanyName(accountService.AccountId), accountService.Id)
+                Body = String.Format("This email is to inform you that the payment method for {0}, associated with account service #{1}, has expired.", EmailManager.GetCompanyName(accountService.AccountId), accountService.Id)
                 Subject = "Expired Payment Method"
             Case AdminNoticeType.PaymentMethodExpiringThisMonth
                 Body = String.Format("This email is to inform you that the payment method for {0}, associated with account service #{1}, expires this month.", EmailManager.GetCompanyName(accountService.AccountId), accountService.Id)

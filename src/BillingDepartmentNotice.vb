@@ -20,7 +20,7 @@ Public Class BillingDepartmentNotice
         ' text.
         Select Case type
             Case AdminNoticeType.PaymentMethodExpired
-                Body = String.Format("This email is to inform you that the payment method for {0}, associated with account service #{1}, will expire soon.", EmailManager.GetCompanyName(accountService.AccountId), accountService.Id)
+                Body = String.Format("This email is to inform you that the payment method for {0}, associated with account service #{1}, has expired.", EmailManager.GetCompanyName(accountService.AccountId), accountService.Id)
             Case AdminNoticeType.PaymentMethodExpiringThisMonth
                 Body = String.Format("This email is to inform you that the payment method for {0}, associated with account service #{1}, expires this month.", EmailManager.GetCompanyName(accountService.AccountId), accountService.Id)
             Case AdminNoticeType.TransactionFailure

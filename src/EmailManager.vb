@@ -8,7 +8,7 @@ Public Class EmailManager
     Friend Shared Sub SetToAddress(ByVal emailAddresses As String, ByVal email As MailMessage)
         If String.IsNullOrEmpty(emailAddresses) Then Exit Sub
         If emailAddresses.Contains(";") Then
-            Dim temp As String() = emailAddresses.Split(";"c)
+            Dim temp As String() = emailAddresses.Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
             For Each address As String In temp
                 email.To.Add(address)
             Next

@@ -25,14 +25,14 @@ Public Class InvoiceSummary
             Select Case inv.InvoiceStatus
                 Case InvoiceStatus.FailedPaymentMethod
 
-                    failedPaymentInvoices.Add(inv)
+                    failedPaymentMethodInvoices.Add(inv)
 
                 Case InvoiceStatus.SuccessfulPayment
 
                     succesfulInvoice.Add(inv)
 
                 Case InvoiceStatus.PaymentMethodDeclined
-                    failedPaymentMethodInvoices.Add(inv)
+                    failedPaymentInvoices.Add(inv)
             End Select
 
         Next

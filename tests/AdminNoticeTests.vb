@@ -31,7 +31,7 @@ Public Class AdminNoticeTests
     End Function
 
     <Theory>
-    <InlineData(AdminNoticeType.PaymentMethodExpired, "Expired Payment Method", "the payment method for Acme Towing & Sons, associated with account service #10, will expire soon.")>
+    <InlineData(AdminNoticeType.PaymentMethodExpired, "Expired Payment Method", "the payment method for Acme Towing & Sons, associated with account service #10, has expired.")>
     <InlineData(AdminNoticeType.PaymentMethodExpiringThisMonth, "Expiring Payment Method", "the payment method for Acme Towing & Sons, associated with account service #10, expires this month.")>
     <InlineData(AdminNoticeType.TransactionFailure, "Transaction Failure", "a transaction failure for Acme Towing & Sons, AccountService #10, Transaction Id #77")>
     <InlineData(99, Nothing, "")>

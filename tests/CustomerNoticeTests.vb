@@ -61,7 +61,7 @@ Public Class CustomerNoticeTests
     <InlineData(2, "Notice: Payment Method Soon To Expire", "for ****1111 is set to expire in 2 month(s)")>
     <InlineData(4, Nothing, Nothing)>
     Public Sub ExpirationNotificationFollowsTheMonthsLeft(monthsUntil As Integer, subject As String, text As String)
-        Dim method As New PaymentMethod With {.BillingContact = Contact("a@acme.example;b@acme.example"),
+        Dim method As New PaymentMethod With {.BillingContact = Contact("a@acme.example;;b@acme.example;"),
                                               .CreditCard = New CreditCard With {.MaskedCardNumber = "****1111"}}
         Dim notice As New ExpirationNotification(monthsUntil, method, New Account)
 

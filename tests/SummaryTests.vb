@@ -21,11 +21,11 @@ Public Class SummaryTests
                      "Invoice# 4, Company: Acme 4, Invoice Amount: " & C(1D) & vbCrLf & vbCrLf & vbCrLf &
                      "Total:" & C(16D) & vbCrLf & vbCrLf &
                      "Failed Payments: " & vbCrLf &
-                     "Invoice# 2, Company: Acme 2, Invoice Amount: " & C(20D) & vbCrLf & vbCrLf & vbCrLf &
-                     "Total:" & C(20D) & vbCrLf & vbCrLf &
-                     "Invoices not billed due to an expired credit card: " & vbCrLf &
                      "Invoice# 3, Company: Acme 3, Invoice Amount: " & C(30D) & vbCrLf & vbCrLf & vbCrLf &
-                     "Total:" & C(30D), summary.Body)
+                     "Total:" & C(30D) & vbCrLf & vbCrLf &
+                     "Invoices not billed due to an expired credit card: " & vbCrLf &
+                     "Invoice# 2, Company: Acme 2, Invoice Amount: " & C(20D) & vbCrLf & vbCrLf & vbCrLf &
+                     "Total:" & C(20D), summary.Body)
     End Sub
 
     <Fact>
@@ -38,10 +38,10 @@ Public Class SummaryTests
                      "Invoice#1, Company: Acme 1, Invoice Amount: " & C(15D) & vbCrLf & vbCrLf &
                      "Total:" & C(15D) & vbCrLf & vbCrLf &
                      "Reprocessing Failed" & vbCrLf &
-                     "Invoice#2, Company: Acme 2, Invoice Amount: " & C(20D) & ". Initial Invoice Date: 03/14/2026" & vbCrLf & vbCrLf &
-                     "Total:" & C(20D) & vbCrLf & vbCrLf &
-                     "Invoices not reprocessed due to an expired credit card: " & vbCrLf &
                      "Invoice#3, Company: Acme 3, Invoice Amount: " & C(30D) & ". Initial Invoice Date: 03/14/2026" & vbCrLf & vbCrLf &
-                     "Total:" & C(30D), summary.Body)
+                     "Total:" & C(30D) & vbCrLf & vbCrLf &
+                     "Invoices not reprocessed due to an expired credit card: " & vbCrLf &
+                     "Invoice#2, Company: Acme 2, Invoice Amount: " & C(20D) & ". Initial Invoice Date: 03/14/2026" & vbCrLf & vbCrLf &
+                     "Total:" & C(20D), summary.Body)
     End Sub
 End Class
