@@ -66,7 +66,7 @@ Public Class InvoiceSummary
     Private Sub formatList(ByRef invoices As List(Of Invoice))
         Dim total As Decimal = 0
         For Each inv In invoices
-            Body &= String.Format("Invoice# {0}, Company: {1}, Invoice Amount: {2:c}", DirectCast(inv, AccountEntity).Id, inv.Account.CompanyName, inv.InvoiceTotal)
+            Body &= String.Format("Invoice# {0}, Company: {1}, Invoice Amount: {2:c}", inv.Id, inv.Account.CompanyName, inv.InvoiceTotal)
             Body &= vbCrLf
             Body &= vbCrLf
             total += inv.InvoiceTotal

@@ -60,9 +60,9 @@ Public Class OpenInvoiceSummary
         For Each inv In invoices
             ' Successful rows omit the date. Every other row adds the invoice's InvoiceDate.
             If inv.InvoiceStatus = Objects.InvoiceStatus.SuccessfulPayment Then
-                Body &= String.Format("Invoice#{0}, Company: {1}, Invoice Amount: {2:c}", DirectCast(inv, AccountEntity).Id, inv.Account.CompanyName, inv.InvoiceTotal)
+                Body &= String.Format("Invoice#{0}, Company: {1}, Invoice Amount: {2:c}", inv.Id, inv.Account.CompanyName, inv.InvoiceTotal)
             Else
-                Body &= String.Format("Invoice#{0}, Company: {1}, Invoice Amount: {2:c}. Initial Invoice Date: {3:MM/dd/yyyy}", DirectCast(inv, AccountEntity).Id, inv.Account.CompanyName, inv.InvoiceTotal, inv.InvoiceDate)
+                Body &= String.Format("Invoice#{0}, Company: {1}, Invoice Amount: {2:c}. Initial Invoice Date: {3:MM/dd/yyyy}", inv.Id, inv.Account.CompanyName, inv.InvoiceTotal, inv.InvoiceDate)
             End If
             Body &= vbCrLf
             Body &= vbCrLf

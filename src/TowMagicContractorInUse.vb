@@ -27,7 +27,7 @@ Public Class TowMagicContractorInUse
 
 
         Return String.Format("<div><p>Hello,<br/><br/> This email is to inform you that the company {0}, TowMagic User {3}, has added the contractor id ""{1}"" for the motor club ""{2}"".<br/><br/>The system could not automatically assign billing for  this contractor id because the contractor id is currently in use by the following companies:<br/> <br/>{4}<br/><br/></p><br/><p>Thank you for resolving this issue,<br/> <br/>Northwind Systems Company</p></div> ", _
-                     System.Net.WebUtility.HtmlEncode(Convert.ToString(EmailManager.GetCompanyByTowMagicId(_contractor.UserId))), _
+                     System.Net.WebUtility.HtmlEncode(EmailManager.GetCompanyByTowMagicId(_contractor.UserId)), _
                      System.Net.WebUtility.HtmlEncode(_contractor.ContractorId), _
                      System.Net.WebUtility.HtmlEncode(CType(_contractor.MotorClub, Objects.MotorClubSource).ToString()), _
                      System.Net.WebUtility.HtmlEncode(Convert.ToString(_contractor.UserId)), _

@@ -26,7 +26,7 @@ Public Class TowMagicMultipleServices
 
         ' Unlike the other two alerts, ContractorId is trimmed before it is encoded.
         Return String.Format(emailFormat, _
-                     System.Net.WebUtility.HtmlEncode(Convert.ToString(EmailManager.GetCompanyByTowMagicId(_contractor.UserId))), _
+                     System.Net.WebUtility.HtmlEncode(EmailManager.GetCompanyByTowMagicId(_contractor.UserId)), _
                      System.Net.WebUtility.HtmlEncode(_contractor.ContractorId.Trim), _
                      System.Net.WebUtility.HtmlEncode(CType(_contractor.MotorClub, Objects.MotorClubSource).ToString()), _
                      System.Net.WebUtility.HtmlEncode(Convert.ToString(_contractor.UserId)), _
@@ -42,7 +42,7 @@ Public Class TowMagicMultipleServices
 
         For Each id In _accountServiceIds
             If id.HasValue Then
-                companies &= System.Net.WebUtility.HtmlEncode(Convert.ToString(EmailManager.GetCompanyByAccountServiceId(id.Value))) & ";<br />"
+                companies &= System.Net.WebUtility.HtmlEncode(EmailManager.GetCompanyByAccountServiceId(id.Value)) & ";<br />"
             End If
         Next
 
