@@ -13,7 +13,6 @@ Public Class DiscountError
         Me.Subject = "Discount Error"
         Me.To.Add(My.Settings.ToAdminFromAddress)
         Me.From = New System.Net.Mail.MailAddress(My.Settings.ToAdminFromAddress)
-        Dim acc As New Account
 
         ' This covers the case where a discount exceeds the calculated charge. The text says the
         ' account was not charged.

@@ -8,8 +8,7 @@ Public Class EmailManager
     Friend Shared Sub SetToAddress(ByVal emailAddresses As String, ByVal email As MailMessage)
         If String.IsNullOrEmpty(emailAddresses) Then Exit Sub
         If emailAddresses.Contains(";") Then
-            Dim temp As String() = emailAddresses.Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
-            For Each address As String In temp
+            For Each address As String In emailAddresses.Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
                 email.To.Add(address)
             Next
         Else

@@ -21,7 +21,6 @@ Public Class TowMagicMultipleServices
 
     Private Function getBody() As String
         Dim emailFormat As String = "<div><p>Hello,<br><br>This email is to inform you that the company {0}, TowMagic User {3}, has added the contractor id ""{1}"" for the motor club ""{2}"".<br><br> The system could not automatically assign billing for this contractor  id because the user that added the contractor id has one, or more,  contractor ids that are being paid for by the following  companies<br><br>{4}<br><br>The above companies are  currently in the billing system.</p> <br><p>Thank you for resolving this issue,<br><br> Northwind Systems Company</p></div>"
-        Dim html As String = String.Empty
 
 
         ' Unlike the other two alerts, ContractorId is trimmed before it is encoded.
