@@ -73,12 +73,12 @@ Public Class EmailManager
     Friend Shared Function GetCompanyByTowMagicId(userId As Integer) As String
         Dim company As String = String.Empty
         Using daa As New DAAssistantEntities
-            Dim userNames = From users In daa.DAAUser _
+            Dim userCompanies = From users In daa.DAAUser _
                             Where users.User_id = userId _
                             Take 1 _
                             Select userCompany = users.Company
 
-            If userNames.Count = 1 Then company = userNames.First
+            If userCompanies.Count = 1 Then company = userCompanies.First
         End Using
 
         Return company
@@ -99,11 +99,11 @@ Public Class EmailManager
     End Function
 
     ''' <summary>
-    ''' Returns ServiceStatus 0 when no service matches, so a missing service looks the same as a
-    ''' status whose value is 0.
+    ''' Returns ServiceStatus.Active when no service matches, so a missing service looks the same
+    ''' as an active one.
     ''' </summary>
     Friend Shared Function GetAccountServiceStatus(accountServiceId As Integer) As ServiceStatus
-        Dim status As ServiceStatus = 0
+        Dim status As ServiceStatus = ServiceStatus.Active
         Using accountDBEntities As New AccountDBEntities()
             Dim statusFromAccSrv = From accSrvs In accountDBEntities.AccountServices _
                                         Where accSrvs.AccountServiceId = accountServiceId _
